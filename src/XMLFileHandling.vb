@@ -292,13 +292,17 @@ Public NotInheritable Class XMLFileHandling
     ''' </summary>
     ''' <param name="objectToSerialize">The assesmentobject to serialize.</param>
     ''' <param name="writingPath">The path of the file.</param>
-    ''' <remarks>The saved file will be ziped and encrypted.</remarks>
+    ''' <remarks>The saved file will be ziped and encrypted unless zippedAndEncrypted is False.</remarks>
     Public Shared Sub serializeObject(ByVal objectToSerialize As Object, ByVal writingPath As String, ByVal zippedAndEncrypted As Boolean)
         Try
             Dim outputStream As New MemoryStream
             outputStream = serialiseObject(objectToSerialize)
-            Dim zippedStream As MemoryStream = doZipStream(outputStream, "Assessment.xml")
-            Dim encryptedStream As MemoryStream = encryptFile(zippedStream)
+            Dim zippedStream As MemoryStream = outputStream
+            Dim encryptedStream As MemoryStream = outputStream
+            If zippedAndEncrypted Then
+                zippedStream = doZipStream(outputStream, "Assessment.xml")
+                encryptedStream = encryptFile(zippedStream)
+            End If
 
             Dim fsOut As New FileStream(writingPath, FileMode.Create)
             encryptedStream.WriteTo(fsOut)
@@ -351,9 +355,10 @@ Public NotInheritable Class XMLFileHandling
     ''' <param name="readingPath">The path the file is at on the harddisk.</param>
     ''' <param name="isZippedAndEncrypted">Marks if the file is zipped and encrypted or not.</param>
     ''' <returns>The deserialized Assessmentobject.</returns>
-    ''' <remarks>The saved file will be ziped and encrypted.</remarks>
+    ''' <remarks>A file that is not zipped and encrypted is read as plain XML.</remarks>
     Public Shared Function deserializeObject(ByVal deserializedObject As Object, ByVal readingPath As String, ByVal isZippedAndEncrypted As Boolean) As Object
 
+        If Not isZippedAndEncrypted Then Return deserialiseObject(deserializedObject, readingPath)
         Dim tempPath As String = System.IO.Path.GetTempFileName
 
         Try

@@ -53,8 +53,10 @@ Public Class AdvancedPractices
     Private pTORRELIOIssueRevNumber As Integer
 
     ''' <summary>
-    ''' This returns the part ID held in APTexts. Despite the field name, it holds no texts.
+    ''' This returns the part ID held in APTexts. Despite the field name, it holds no texts. It is
+    ''' written as AdvancedPracticesId, the element of AdvancedPractices02.AdvancedPractices.
     ''' </summary>
+    <Xml.Serialization.XmlElement("AdvancedPracticesId")> _
     Public Property APTextAPId() As String
         Get
             Return Me.APTexts
