@@ -24,9 +24,8 @@ Public Class SerializableHashtableDictionary
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
         MyBase.New(info, context)
         If info Is Nothing Then Throw New ArgumentNullException("info")
-        ' info must not be Nothing; the serializer is restored under the same
-        ' "hashtableSerializer" name GetObjectData writes.
-        HashtableSerializer = DirectCast(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+        ' info must not be Nothing. XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+        HashtableSerializer = New XmlSerializer(GetType(ListEntry))
     End Sub
 
     Public Function GetSchema() As XmlSchema Implements IXmlSerializable.GetSchema
@@ -36,7 +35,6 @@ Public Class SerializableHashtableDictionary
     <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
   Public Overrides Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
         If info Is Nothing Then Throw New ArgumentNullException("info")
-        info.AddValue("hashtableSerializer", HashtableSerializer)
         MyBase.GetObjectData(info, context)
     End Sub
 

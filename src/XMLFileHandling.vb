@@ -62,10 +62,10 @@ Public NotInheritable Class XMLFileHandling
 
         Try
 
-            Dim sr As New StreamReader(readingPath)
-            Dim x As New XmlSerializer(deserializedObject.GetType)
-            deserializedObject = x.Deserialize(sr)
-            sr.Close()
+            Using sr As New StreamReader(readingPath)
+                Dim x As New XmlSerializer(deserializedObject.GetType)
+                deserializedObject = x.Deserialize(sr)
+            End Using
 
         Catch ex1 As FileNotFoundException
             Return Nothing
@@ -251,32 +251,33 @@ Public NotInheritable Class XMLFileHandling
     Private Shared Function unencryptFile(ByVal readingPath As String) As MemoryStream
         Dim outStream As New MemoryStream
         Try
-            Dim fsSource As New FileStream(readingPath, FileMode.Open, FileAccess.Read)
+            Using fsSource As New FileStream(readingPath, FileMode.Open, FileAccess.Read)
 
-            Dim desDecrypt As New TripleDESCryptoServiceProvider()
-            desDecrypt.Key = XMLFileHandling.ByteKey
-            desDecrypt.IV = XMLFileHandling.ByteIV
+                Dim desDecrypt As New TripleDESCryptoServiceProvider()
+                desDecrypt.Key = XMLFileHandling.ByteKey
+                desDecrypt.IV = XMLFileHandling.ByteIV
 
-            Dim decrypt As ICryptoTransform = desDecrypt.CreateDecryptor
+                Dim decrypt As ICryptoTransform = desDecrypt.CreateDecryptor
 
-            Dim cryptostream As New CryptoStream(fsSource, decrypt, CryptoStreamMode.Read)
-            Dim size As Integer = 2048
-            Dim d_data(2048) As Byte
-            Do
-                size = cryptostream.Read(d_data, 0, d_data.Length)
-                If size > 0 Then
-                    outStream.Write(d_data, 0, size)
-                Else
-                    Exit Do
-                End If
-            Loop
+                Dim cryptostream As New CryptoStream(fsSource, decrypt, CryptoStreamMode.Read)
+                Dim size As Integer = 2048
+                Dim d_data(2048) As Byte
+                Do
+                    size = cryptostream.Read(d_data, 0, d_data.Length)
+                    If size > 0 Then
+                        outStream.Write(d_data, 0, size)
+                    Else
+                        Exit Do
+                    End If
+                Loop
 
-            ' close the stream.
-            cryptostream.Close()
-            fsSource.Close()
+                ' close the stream.
+                cryptostream.Close()
+                fsSource.Close()
 
-            decrypt.Dispose()
-            desDecrypt.Clear()
+                decrypt.Dispose()
+                desDecrypt.Clear()
+            End Using
 
         Catch ex As Exception
             outStream.Close()
@@ -304,12 +305,13 @@ Public NotInheritable Class XMLFileHandling
                 encryptedStream = encryptFile(zippedStream)
             End If
 
-            Dim fsOut As New FileStream(writingPath, FileMode.Create)
-            encryptedStream.WriteTo(fsOut)
-            fsOut.Flush()
-            zippedStream.Close()
-            outputStream.Close()
-            fsOut.Close()
+            Using fsOut As New FileStream(writingPath, FileMode.Create)
+                encryptedStream.WriteTo(fsOut)
+                fsOut.Flush()
+                zippedStream.Close()
+                outputStream.Close()
+                fsOut.Close()
+            End Using
         Catch ex As Exception
             Dim Message As String = ""
             Message = "Could not save the file. Please try again."

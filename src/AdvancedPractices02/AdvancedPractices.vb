@@ -375,13 +375,11 @@ Public Class AdvancedPracticesDictionary
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
         ' call the base constructor (mandatory)
         MyBase.New(info, context)
-        ' retrive our Serializer from the SerializationInfo object
         If info Is Nothing Then
             Throw New ArgumentNullException("info")
         End If
-        ' The key "hashtableSerializer" must match the one written in GetObjectData, or restoring
-        ' a binary-serialized dictionary fails.
-        Me.HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(System.Xml.Serialization.XmlSerializer)), System.Xml.Serialization.XmlSerializer)
+        ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+        Me.HashtableSerializer = New Xml.Serialization.XmlSerializer(GetType(AdvancedPracticeListEntry))
     End Sub
 
     ' the ISerializable interface implementation
@@ -391,10 +389,6 @@ Public Class AdvancedPracticesDictionary
             Throw New ArgumentNullException("info")
         End If
 
-        ' save the serializer in the SerializationInfo object
-        info.AddValue("hashtableSerializer", Me.HashtableSerializer)
-        ' The serializer value and the base data go into the same SerializationInfo, so their keys
-        ' must not collide.
         MyBase.GetObjectData(info, context)
     End Sub
 

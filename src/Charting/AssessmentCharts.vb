@@ -195,9 +195,8 @@ End Class
     If info Is Nothing Then
       Throw New ArgumentNullException("info")
     End If
-    ' Reads back the serializer under the same "hashtableSerializer" key that GetObjectData
-    ' writes.
-    HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+    ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+    HashtableSerializer = New XmlSerializer(GetType(AssessmentChartsListEntry))
   End Sub
 
   <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, _
@@ -207,7 +206,6 @@ End Class
     If info Is Nothing Then
       Throw New ArgumentNullException("info")
     End If
-    info.AddValue("hashtableSerializer", HashtableSerializer)
     MyBase.GetObjectData(info, context)
   End Sub
 

@@ -25,8 +25,8 @@ Public Class ChartLegendDictionary
     End Sub
 
     ''' <summary>
-    ''' Called by binary deserialization. It reads back the XmlSerializer under the same
-    ''' "hashtableSerializer" key that GetObjectData writes, so the two key strings must stay equal.
+    ''' Called by binary deserialization. XmlSerializer is not serializable, so GetObjectData leaves
+    ''' it out and it is built anew here.
     ''' </summary>
     Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
         MyBase.New(info, context)
@@ -36,7 +36,7 @@ Public Class ChartLegendDictionary
         End If
 
         'enable the deserialized Dictionary to serialize its Keys and Values properly
-        hashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+        hashtableSerializer = New XmlSerializer(GetType(ChartLegendListEntry))
     End Sub
 
     <SecurityPermission(SecurityAction.Demand, SerializationFormatter:=True)> _
@@ -45,8 +45,6 @@ Public Class ChartLegendDictionary
             Throw New ArgumentNullException("info")
         End If
 
-        'enable this object's instantiators (deserializers) to specify how to serialize Key and Value
-        info.AddValue("hashtableSerializer", hashtableSerializer)
         MyBase.GetObjectData(info, context)
     End Sub
 

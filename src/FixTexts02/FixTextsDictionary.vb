@@ -25,8 +25,8 @@ Public Class FixTextsDictionary
     End Sub
 
     ''' <summary>
-    ''' Called by binary deserialization. The key "hashtableSerializer" must match the one
-    ''' GetObjectData writes, and the casing of the field name plays no part.
+    ''' Called by binary deserialization. XmlSerializer is not serializable, so GetObjectData leaves
+    ''' it out and it is built anew here.
     ''' </summary>
     Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
         MyBase.New(info, context)
@@ -36,7 +36,7 @@ Public Class FixTextsDictionary
         End If
 
         'enable the deserialized Dictionary to serialize its Keys and Values properly
-        HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+        HashtableSerializer = New XmlSerializer(GetType(FixTextListEntry))
     End Sub
 
     <SecurityPermission(SecurityAction.Demand, SerializationFormatter:=True)> Public Overrides Sub GetObjectData(ByVal info As SerializationInfo, ByVal context As StreamingContext)
@@ -44,8 +44,6 @@ Public Class FixTextsDictionary
             Throw New ArgumentNullException("info")
         End If
 
-        'enable this object's instantiators (deserializers) to specify how to serialize Key and Value
-        info.AddValue("hashtableSerializer", HashtableSerializer)
         MyBase.GetObjectData(info, context)
     End Sub
 

@@ -20,8 +20,8 @@ Namespace Languages
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            ' The key "hashtableSerializer" must match the one written in GetObjectData.
-            HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+            HashtableSerializer = New XmlSerializer(GetType(LanguageListEntry))
         End Sub
 
         <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
@@ -29,7 +29,6 @@ Namespace Languages
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
         End Sub
 

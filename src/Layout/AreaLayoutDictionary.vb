@@ -31,9 +31,8 @@ Namespace Layout
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            ' The name must match the one used in GetObjectData, or restoring the serializer
-            ' fails.
-            HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+            HashtableSerializer = New XmlSerializer(GetType(AreaLayoutListEntry))
         End Sub
 
         <SecurityPermission(SecurityAction.Demand, SerializationFormatter:=True)> _
@@ -41,8 +40,6 @@ Namespace Layout
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            ' This is stored under the same name the deserialization constructor reads.
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
         End Sub
 

@@ -28,13 +28,12 @@ Namespace LayoutAreaDefinitions
         Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             If info Is Nothing Then Throw New ArgumentNullException("info")
-            HashtableSerializer = DirectCast(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            HashtableSerializer = New XmlSerializer(GetType(LayoutAreaListEntry))
         End Sub
 
         <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
         Public Overrides Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
             If info Is Nothing Then Throw New ArgumentNullException("info")
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
         End Sub
 

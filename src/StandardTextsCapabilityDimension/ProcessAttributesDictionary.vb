@@ -26,21 +26,17 @@ Namespace StandardTextsCapabilityDimension
             End If
 
             'create Serializer
-            HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(System.Xml.Serialization.XmlSerializer)), Xml.Serialization.XmlSerializer)
+            HashtableSerializer = New Xml.Serialization.XmlSerializer(GetType(ProcessAttributesListEntry))
         End Sub
 
         'GetObjectDatas Member zum serialisieren, muss immer mit Demand Attributen versehen sein !!!
         <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
         Public Overrides Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
 
-            ' The key "hashtableSerializer" pairs with the GetValue call in the deserialization
-            ' constructor.
             If info Is Nothing Then
                 Throw New System.ArgumentNullException("info")
             End If
 
-            'Serialize Serializer
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
 
         End Sub

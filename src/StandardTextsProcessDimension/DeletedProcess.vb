@@ -48,21 +48,17 @@ Namespace StandardTextsProcessDimension
             End If
 
             'create Serializer
-            HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(System.Xml.Serialization.XmlSerializer)), Xml.Serialization.XmlSerializer)
+            HashtableSerializer = New Xml.Serialization.XmlSerializer(GetType(DeletedProcessListEntry))
         End Sub
 
         'GetObjectDatas Member zum serialisieren, muss immer mit Demand Attributen versehen sein !!!
         <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
         Public Overrides Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
 
-            ' The name "hashtableSerializer" must match the one the deserialization constructor
-            ' reads back.
             If info Is Nothing Then
                 Throw New System.ArgumentNullException("info")
             End If
 
-            'Serialize Serializer
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
 
         End Sub

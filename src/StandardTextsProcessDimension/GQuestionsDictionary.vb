@@ -26,7 +26,7 @@ Namespace StandardTextsProcessDimension
             End If
 
             'create Serializer
-            HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(System.Xml.Serialization.XmlSerializer)), Xml.Serialization.XmlSerializer)
+            HashtableSerializer = New Xml.Serialization.XmlSerializer(GetType(GQuestionListEntry))
         End Sub
 
         'GetObjectDatas Member zum serialisieren, muss immer mit Demand Attributen versehen sein !!!
@@ -37,8 +37,6 @@ Namespace StandardTextsProcessDimension
                 Throw New System.ArgumentNullException("info")
             End If
 
-            'Serialize Serializer
-            info.AddValue("hashtableSerializer", HashtableSerializer)
             MyBase.GetObjectData(info, context)
 
         End Sub

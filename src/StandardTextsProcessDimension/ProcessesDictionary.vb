@@ -39,8 +39,8 @@ Namespace StandardTextsProcessDimension
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            ' The key must match the one written in GetObjectData.
-            Me.HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+            Me.HashtableSerializer = New XmlSerializer(GetType(ProcessListEntry))
 		End Sub
 #End Region
 
@@ -61,8 +61,6 @@ Namespace StandardTextsProcessDimension
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            ' Written under the same key the deserialization constructor reads back.
-            info.AddValue("hashtableSerializer", Me.HashtableSerializer)
 			MyBase.GetObjectData(info, context)
 		End Sub
 #End Region

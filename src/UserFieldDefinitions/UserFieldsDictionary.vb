@@ -24,7 +24,7 @@ Namespace UserFieldDefinitions
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            Me.HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            Me.HashtableSerializer = New XmlSerializer(GetType(UserFieldsListEntry))
 		End Sub
 #End Region
 
@@ -35,7 +35,6 @@ Namespace UserFieldDefinitions
             If info Is Nothing Then
                 Throw New ArgumentNullException("info")
             End If
-            info.AddValue("hashtableSerializer", Me.HashtableSerializer)
 			MyBase.GetObjectData(info, context)
 		End Sub
 #End Region

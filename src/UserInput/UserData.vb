@@ -485,8 +485,8 @@ Namespace UserInput
             MyBase.New(info, context)
             If info Is Nothing Then Throw New ArgumentNullException("info")
 
-            ' The key must match the name written in GetObjectData, or GetValue throws.
-            Me.HashtableSerializer = CType(info.GetValue("hashtableSerializer", GetType(XmlSerializer)), XmlSerializer)
+            ' XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+            Me.HashtableSerializer = New XmlSerializer(GetType(UserDataProcessListEntry))
         End Sub
 
 
@@ -494,7 +494,6 @@ Namespace UserInput
         <System.Security.Permissions.SecurityPermissionAttribute(System.Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
         Public Overrides Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
             If info Is Nothing Then Throw New ArgumentNullException("info")
-            info.AddValue("hashtableSerializer", Me.HashtableSerializer)
             MyBase.GetObjectData(info, context)
         End Sub
 
