@@ -24,7 +24,8 @@ Public Class SerializableHashtableDictionary
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
         MyBase.New(info, context)
         If info Is Nothing Then Throw New ArgumentNullException("info")
-        ' info must not be Nothing. XmlSerializer is not serializable, so GetObjectData leaves it out and it is built anew here.
+        ' info must not be Nothing. XmlSerializer is not serializable, so GetObjectData leaves it
+        ' out and it is built anew here.
         HashtableSerializer = New XmlSerializer(GetType(ListEntry))
     End Sub
 
