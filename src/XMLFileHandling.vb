@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.Security.Cryptography
 Imports ICSharpCode.SharpZipLib.Core
 Imports ICSharpCode.SharpZipLib.Zip
-Imports ICSharpCode.SharpZipLib.Checksums
+Imports ICSharpCode.SharpZipLib.Checksum
 
 ''' <remarks>Cipher Code is PC1+DES/CBC (1+7) PKCS5Padding</remarks>
 Public NotInheritable Class XMLFileHandling
@@ -296,8 +296,7 @@ Public NotInheritable Class XMLFileHandling
     ''' <remarks>The saved file will be ziped and encrypted unless zippedAndEncrypted is False.</remarks>
     Public Shared Sub serializeObject(ByVal objectToSerialize As Object, ByVal writingPath As String, ByVal zippedAndEncrypted As Boolean)
         Try
-            Dim outputStream As New MemoryStream
-            outputStream = serialiseObject(objectToSerialize)
+            Dim outputStream As MemoryStream = serialiseObject(objectToSerialize)
             Dim zippedStream As MemoryStream = outputStream
             Dim encryptedStream As MemoryStream = outputStream
             If zippedAndEncrypted Then
@@ -313,8 +312,7 @@ Public NotInheritable Class XMLFileHandling
                 fsOut.Close()
             End Using
         Catch ex As Exception
-            Dim Message As String = ""
-            Message = "Could not save the file. Please try again."
+            Dim Message As String = "Could not save the file. Please try again."
             Message &= Environment.NewLine & Environment.NewLine
             Message &= "Error detail: " & Environment.NewLine
             Message &= ex.Message
@@ -332,8 +330,7 @@ Public NotInheritable Class XMLFileHandling
     Public Shared Function serializeObject(ByVal objectToSerialize As Object) As MemoryStream
 
         Try
-            Dim outputStream As New MemoryStream
-            outputStream = serialiseObject(objectToSerialize)
+            Dim outputStream As MemoryStream = serialiseObject(objectToSerialize)
             Dim zippedStream As MemoryStream = doZipStream(outputStream, "Assessment.xml")
             Dim encryptedStream As MemoryStream = encryptFile(zippedStream)
 
@@ -341,8 +338,7 @@ Public NotInheritable Class XMLFileHandling
 
             Return encryptedStream
         Catch ex As Exception
-            Dim Message As String = ""
-            Message = "Could not save the file. Please try again."
+            Dim Message As String = "Could not save the file. Please try again."
             Message &= Environment.NewLine & Environment.NewLine
             Message &= "Error detail: " & Environment.NewLine
             Message &= ex.Message
@@ -408,9 +404,7 @@ Public NotInheritable Class XMLFileHandling
     ''' <remarks>Use this to deserialise an object from its stream.</remarks>
     Public Shared Function deserializeObject(ByVal deserializedObject As Object, ByVal stringReader As StringReader) As Object
 
-        deserializedObject = deserialiseObject(deserializedObject, stringReader)
-
-        Return deserializedObject
+        Return deserialiseObject(deserializedObject, stringReader)
 
     End Function
 
