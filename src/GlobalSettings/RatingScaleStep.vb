@@ -30,14 +30,12 @@ Namespace GlobalSettings
         ''' <returns>True = equal, False = different</returns>
         Public Overloads Function compareTo(ByVal ratingScaleStepToCompare As RatingScaleStep) As Boolean
             ' The base comparison runs first, so id, colours and texts are checked before Value.
-            Dim o As RatingScaleStep
-            o = CType(ratingScaleStepToCompare, RatingScaleStep)
-            If Not MyBase.compareTo(o) Then
+            If Not MyBase.compareTo(ratingScaleStepToCompare) Then
                 Return False
             End If
             ' Value is compared as an exact Double. For example, 0.1 + 0.2 against 0.3 counts as
             ' different.
-            If Me.Value <> o.Value Then
+            If Me.Value <> ratingScaleStepToCompare.Value Then
                 Return False
             End If
 

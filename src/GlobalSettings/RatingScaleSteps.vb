@@ -45,18 +45,16 @@ Namespace GlobalSettings
         ''' <returns>True = equal, False = different</returns>
         Public Function compareTo(ByVal ratingScaleSteps As RatingScaleSteps) As Boolean
             ' Both objects must have a RatingStep list and a StepUnanswered that are not Nothing.
-            Dim o As RatingScaleSteps
-            o = CType(ratingScaleSteps, RatingScaleSteps)
             ' A count mismatch returns at once, so the loop below never indexes past the shorter
             ' list.
-            If Me.RatingStep.Count <> o.RatingStep.Count Then
+            If Me.RatingStep.Count <> ratingScaleSteps.RatingStep.Count Then
                 Return False
             End If
             ' Items are paired by index, so order matters. Steps A,B against B,A count as
             ' different.
             For i As Integer = 0 To Me.RatingStep.Count - 1 Step 1
                 Dim item1 As RatingScaleStep = CType(Me.RatingStep.Item(i), RatingScaleStep)
-                Dim item2 As RatingScaleStep = CType(o.RatingStep.Item(i), RatingScaleStep)
+                Dim item2 As RatingScaleStep = CType(ratingScaleSteps.RatingStep.Item(i), RatingScaleStep)
                 ' item1 is typed RatingScaleStep, so this calls the overload that also compares
                 ' Value.
                 If item1.compareTo(item2) = False Then
@@ -65,7 +63,7 @@ Namespace GlobalSettings
             Next
 
             ' StepUnanswered uses the RatingStep comparison of id, colours and texts.
-            If Me.StepUnanswered.compareTo(o.StepUnanswered) = False Then
+            If Me.StepUnanswered.compareTo(ratingScaleSteps.StepUnanswered) = False Then
                 Return False
             End If
 
@@ -142,27 +140,25 @@ Namespace GlobalSettings
         Public Function compareTo(ByVal ratingStepToCompare As RatingStep) As Boolean
             ' Before comparing, the argument must not be Nothing. Both StepColors with their back
             ' and fore colours must be set, as must Acronym, Name and Description on both sides.
-            Dim o As RatingStep
-            o = CType(ratingStepToCompare, RatingStep)
-            If Me.RatingStepId <> o.RatingStepId Then
+            If Me.RatingStepId <> ratingStepToCompare.RatingStepId Then
                 Return False
             End If
 
             ' Any single differing channel makes the steps different, for example a back colour
             ' Red of 255 against 254.
-            If Me.StepColors.StepBackColor.Red.CompareTo(o.StepColors.StepBackColor.Red) <> 0 Or _
-            Me.StepColors.StepBackColor.Green.CompareTo(o.StepColors.StepBackColor.Green) <> 0 Or _
-            Me.StepColors.StepBackColor.Blue.CompareTo(o.StepColors.StepBackColor.Blue) <> 0 Then
+            If Me.StepColors.StepBackColor.Red.CompareTo(ratingStepToCompare.StepColors.StepBackColor.Red) <> 0 Or _
+            Me.StepColors.StepBackColor.Green.CompareTo(ratingStepToCompare.StepColors.StepBackColor.Green) <> 0 Or _
+            Me.StepColors.StepBackColor.Blue.CompareTo(ratingStepToCompare.StepColors.StepBackColor.Blue) <> 0 Then
                 Return False
             End If
-            If Me.StepColors.StepForeColor.Red.CompareTo(o.StepColors.StepForeColor.Red) <> 0 Or _
-                Me.StepColors.StepForeColor.Green.CompareTo(o.StepColors.StepForeColor.Green) <> 0 Or _
-                Me.StepColors.StepForeColor.Blue.CompareTo(o.StepColors.StepForeColor.Blue) <> 0 Then
+            If Me.StepColors.StepForeColor.Red.CompareTo(ratingStepToCompare.StepColors.StepForeColor.Red) <> 0 Or _
+                Me.StepColors.StepForeColor.Green.CompareTo(ratingStepToCompare.StepColors.StepForeColor.Green) <> 0 Or _
+                Me.StepColors.StepForeColor.Blue.CompareTo(ratingStepToCompare.StepColors.StepForeColor.Blue) <> 0 Then
                 Return False
             End If
             ' Equal counts are required first, so the index loop below can read both sorted lists
             ' at the same positions.
-            If Me.Acronym.Count <> o.Acronym.Count Then
+            If Me.Acronym.Count <> ratingStepToCompare.Acronym.Count Then
                 Return False
             End If
             Dim valO As DictionaryEntry
@@ -175,7 +171,7 @@ Namespace GlobalSettings
                 original.Add(valO.Key, valO.Value)
             Next
             Dim newOne As New SortedList
-            For Each valN In o.Acronym
+            For Each valN In ratingStepToCompare.Acronym
                 newOne.Add(valN.Key, valN.Value)
             Next
             Dim valOrig As Lang
@@ -190,7 +186,7 @@ Namespace GlobalSettings
             Next
 
             ' Name and then Description follow the same count, sort and pairwise steps as Acronym.
-            If Not (Me.Name.Count = o.Name.Count) Then
+            If Not (Me.Name.Count = ratingStepToCompare.Name.Count) Then
                 Return False
             End If
             Dim valOName As DictionaryEntry
@@ -200,7 +196,7 @@ Namespace GlobalSettings
                 originalName.Add(valOName.Key, valOName.Value)
             Next
             Dim newOneName As New SortedList
-            For Each valNName In o.Name
+            For Each valNName In ratingStepToCompare.Name
                 newOneName.Add(valNName.Key, valNName.Value)
             Next
             Dim valOrigName As Lang
@@ -213,7 +209,7 @@ Namespace GlobalSettings
                 End If
             Next
 
-            If Not (Me.Description.Count = o.Description.Count) Then
+            If Not (Me.Description.Count = ratingStepToCompare.Description.Count) Then
                 Return False
             End If
             Dim valODescription As DictionaryEntry
@@ -223,7 +219,7 @@ Namespace GlobalSettings
                 originalDescription.Add(valODescription.Key, valODescription.Value)
             Next
             Dim newOneDescription As New SortedList
-            For Each valNDescription In o.Description
+            For Each valNDescription In ratingStepToCompare.Description
                 newOneDescription.Add(valNDescription.Key, valNDescription.Value)
             Next
             Dim valOrigDescription As Lang

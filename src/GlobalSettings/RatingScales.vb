@@ -83,16 +83,14 @@ Namespace GlobalSettings
         Public Function compareTo(ByVal ratingScalePracticeToCheck As RatingScalePractice) As Boolean
             ' The argument, its RatingScaleSteps and this object's RatingScaleSteps must not be
             ' Nothing.
-            Dim o As RatingScalePractice
-            o = CType(ratingScalePracticeToCheck, RatingScalePractice)
             ' StepAmount is compared on its own. It is not checked against the number of steps,
             ' which the steps comparison covers separately.
-            If Me.StepAmount <> o.StepAmount Then
+            If Me.StepAmount <> ratingScalePracticeToCheck.StepAmount Then
                 Return False
             End If
             ' Steps are compared by position, so the same steps in another order count as
             ' different.
-            If Me.RatingScaleSteps.compareTo(o.RatingScaleSteps) = False Then
+            If Me.RatingScaleSteps.compareTo(ratingScalePracticeToCheck.RatingScaleSteps) = False Then
                 Return False
             End If
 
@@ -138,12 +136,10 @@ Namespace GlobalSettings
         Public Function compareTo(ByVal ratingScaleProcessControlToCheck As RatingScaleProcessControl) As Boolean
             ' The same rules apply as in RatingScalePractice.compareTo. The argument and both step
             ' lists must not be Nothing, StepAmount is compared first, then the steps by position.
-            Dim o As RatingScaleProcessControl
-            o = CType(ratingScaleProcessControlToCheck, RatingScaleProcessControl)
-            If Me.StepAmount <> o.StepAmount Then
+            If Me.StepAmount <> ratingScaleProcessControlToCheck.StepAmount Then
                 Return False
             End If
-            If Me.RatingScaleSteps.compareTo(o.RatingScaleSteps) = False Then
+            If Me.RatingScaleSteps.compareTo(ratingScaleProcessControlToCheck.RatingScaleSteps) = False Then
                 Return False
             End If
 
