@@ -160,12 +160,12 @@ Public Class AdvancedPractices
     Implements IAssessmentPart
 
     Private APContainedLangs As ContainedLanguages
-    Private APTexts As AdvancedPracticesDictionary
-    Private APFieldsId As String
-    Private APFieldsChecksum As String
-    Private APFieldsRevNumber As Integer
-    Private APFieldsRevTexts As Integer
-    Private APFieldsRevStructure As Integer
+    Private APList As AdvancedPracticesDictionary
+    Private APId As String
+    Private APChecksum As String
+    Private APRevNumber As Integer
+    Private APRevTexts As Integer
+    Private APRevStructure As Integer
 
     Private pSynEditCurrentVersion As String
     Private pSynEditMinVersion As String
@@ -189,19 +189,19 @@ Public Class AdvancedPractices
     ''' </summary>
     Public Property AdvancedPracticesList() As AdvancedPracticesDictionary
         Get
-            Return Me.APTexts
+            Return Me.APList
         End Get
         Set(ByVal value As AdvancedPracticesDictionary)
-            Me.APTexts = value
+            Me.APList = value
         End Set
     End Property
 
     Public Property AdvancedPracticesId() As String
         Get
-            Return Me.APFieldsId
+            Return Me.APId
         End Get
         Set(ByVal value As String)
-            Me.APFieldsId = value
+            Me.APId = value
         End Set
     End Property
 
@@ -211,37 +211,37 @@ Public Class AdvancedPractices
     ''' </summary>
     Public Property RevNumber() As Integer Implements IAssessmentPart.RevNumber
         Get
-            Return Me.APFieldsRevNumber
+            Return Me.APRevNumber
         End Get
         Set(ByVal value As Integer)
-            Me.APFieldsRevNumber = value
+            Me.APRevNumber = value
         End Set
     End Property
 
     Public Property RevNumberTextsChanged() As Integer Implements IAssessmentPart.RevNumberTextsChanged
         Get
-            Return Me.APFieldsRevTexts
+            Return Me.APRevTexts
         End Get
         Set(ByVal value As Integer)
-            Me.APFieldsRevTexts = value
+            Me.APRevTexts = value
         End Set
     End Property
 
     Public Property RevNumberStructureChanged() As Integer Implements IAssessmentPart.RevNumberStructureChanged
         Get
-            Return Me.APFieldsRevStructure
+            Return Me.APRevStructure
         End Get
         Set(ByVal value As Integer)
-            Me.APFieldsRevStructure = value
+            Me.APRevStructure = value
         End Set
     End Property
 
     Public Property Checksum() As String Implements IAssessmentPart.Checksum
         Get
-            Return Me.APFieldsChecksum
+            Return Me.APChecksum
         End Get
         Set(ByVal value As String)
-            Me.APFieldsChecksum = value
+            Me.APChecksum = value
         End Set
     End Property
 
@@ -412,14 +412,14 @@ Public Class AdvancedPracticesDictionary
         Array.Sort(allkeys)
 
         ' save all the items
-        Dim boxedEntry As AdvancedPracticeListEntry
-        For Each basicKey As String In allkeys
-            boxedEntry = New AdvancedPracticeListEntry
-            boxedEntry.Key = basicKey
+        Dim entry As AdvancedPracticeListEntry
+        For Each key As String In allkeys
+            entry = New AdvancedPracticeListEntry
+            entry.Key = key
             ' Every value must be an AdvancedPractice or Nothing. Any other type throws
             ' InvalidCastException here and stops the write partway.
-            boxedEntry.Value = DirectCast(Me(basicKey), AdvancedPractice)
-            Me.HashtableSerializer.Serialize(writer, boxedEntry)
+            entry.Value = DirectCast(Me(key), AdvancedPractice)
+            Me.HashtableSerializer.Serialize(writer, entry)
         Next
     End Sub
 
@@ -449,7 +449,7 @@ Public Class AdvancedPracticesDictionary
         ' now we can loop until we reach the end element corresponding 
         ' to this object; note that we assume that child elements 
         ' are within the same depth level as this element
-        Dim boxedEntry As AdvancedPracticeListEntry
+        Dim entry As AdvancedPracticeListEntry
         ' The loop ends at the first node not named AdvancedPracticeListEntry. XmlSerializer uses
         ' the type name as the root element by default, so this name comes from the entry class,
         ' and renaming that class makes files written earlier unreadable. Any other child element
@@ -458,10 +458,10 @@ Public Class AdvancedPracticesDictionary
         Do While Not (reader.EOF) AndAlso reader.Name = "AdvancedPracticeListEntry"
             ' Deserialize consumes the whole entry element and leaves the reader after its end
             ' tag.
-            boxedEntry = DirectCast(Me.HashtableSerializer.Deserialize(reader), AdvancedPracticeListEntry)
+            entry = DirectCast(Me.HashtableSerializer.Deserialize(reader), AdvancedPracticeListEntry)
             ' Entries are added to whatever the dictionary already holds. Nothing is cleared
             ' before reading.
-            Add(boxedEntry.Key, boxedEntry.Value)
+            Add(entry.Key, entry.Value)
             ' This skips whitespace and comments between entries so the name test sees the next
             ' element or the end tag.
             reader.MoveToContent()

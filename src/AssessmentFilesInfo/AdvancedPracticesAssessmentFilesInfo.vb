@@ -18,7 +18,7 @@ Public Class AdvancedPractices
     ''' <summary>
     ''' Primary Key <AssessmentPartId>  
     ''' </summary>
-    Private APTexts As String
+    Private APId As String
     ''' <summary>
     ''' The checksum is stored exactly as assigned. Nothing in this class computes it or compares it
     ''' with the content.
@@ -53,16 +53,16 @@ Public Class AdvancedPractices
     Private pTORRELIOIssueRevNumber As Integer
 
     ''' <summary>
-    ''' This returns the part ID held in APTexts. Despite the field name, it holds no texts. It is
+    ''' This returns the part ID held in APId. Despite the property name, it holds no texts. It is
     ''' written as AdvancedPracticesId, the element of AdvancedPractices02.AdvancedPractices.
     ''' </summary>
     <Xml.Serialization.XmlElement("AdvancedPracticesId")> _
     Public Property APTextAPId() As String
         Get
-            Return Me.APTexts
+            Return Me.APId
         End Get
         Set(ByVal value As String)
-            Me.APTexts = value
+            Me.APId = value
         End Set
     End Property
 

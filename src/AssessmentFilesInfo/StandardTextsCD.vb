@@ -10,7 +10,7 @@ Namespace AssessmentFilesInfo
         Implements IAssessmentPart
 
         'after serializing a file can be read back:
-        Private STCDTexts, SCDChecksum As String
+        Private STCDId, SCDChecksum As String
         ''' <summary>
         ''' Counters start at 0 and are kept exactly as set; no increment or comparison happens in
         ''' this class.
@@ -25,15 +25,15 @@ Namespace AssessmentFilesInfo
         Private pTORRELIOIssueRevNumber As Integer
 
         ''' <summary>
-        ''' The id is held in STCDTexts and stays Nothing until assigned; neither uniqueness nor
+        ''' The id is held in STCDId and stays Nothing until assigned; neither uniqueness nor
         ''' format is checked.
         ''' </summary>
         Public Property StdTextsCDId() As String
             Get
-                StdTextsCDId = STCDTexts
+                StdTextsCDId = STCDId
             End Get
             Set(ByVal Value As String)
-                STCDTexts = Value
+                STCDId = Value
             End Set
         End Property
         Public Property RevNumber() As Integer Implements IAssessmentPart.RevNumber

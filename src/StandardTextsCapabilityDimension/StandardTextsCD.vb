@@ -11,7 +11,7 @@ Namespace StandardTextsCapabilityDimension
         Private SCDContainedLangs As Torrelio.QuestTool.Assessment.Languages.ContainedLanguages
 
         ' identification of StandardTexts capabilities
-        Private STCDTexts As String
+        Private STCDId As String
         ' list of process attributes
         Private SCDProcessAttribs As ProcessAttributesDictionary
         ' checksum
@@ -54,10 +54,10 @@ Namespace StandardTextsCapabilityDimension
 
         Public Property StdTextsCDId() As String
             Get
-                Return STCDTexts
+                Return STCDId
             End Get
             Set(ByVal Value As String)
-                STCDTexts = Value
+                STCDId = Value
             End Set
         End Property
 

@@ -11,7 +11,7 @@ Namespace StandardTextsProcessDimension
         ''' one as a repeated HierarchyElement element with no wrapper, and XmlSerializer rejects
         ''' any other item type.
         ''' </summary>
-        Private containedElementsId As System.Collections.ArrayList   'of HierarchyElement
+        Private containedElements As System.Collections.ArrayList   'of HierarchyElement
 
         ''' <summary>
         ''' list of child elements (Subhierarchies / Processes)
@@ -22,10 +22,10 @@ Namespace StandardTextsProcessDimension
         <Xml.Serialization.XmlElement(Type:=GetType(HierarchyElement))> _
         Public Property HierarchyElements() As System.Collections.ArrayList
             Get
-                Return containedElementsId
+                Return containedElements
             End Get
             Set(ByVal Value As System.Collections.ArrayList)
-                containedElementsId = Value
+                containedElements = Value
             End Set
         End Property
     End Class
