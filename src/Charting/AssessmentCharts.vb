@@ -216,13 +216,13 @@ End Class
     Dim keyCollection As Collections.ICollection = Keys
     ' For an empty dictionary Count - 1 is -1, which declares a zero-length array, so nothing is
     ' written.
-    Dim s(Count - 1) As String
-    keyCollection.CopyTo(s, 0)
-    Array.Sort(s)
-    For Each de As String In s
+    Dim keysArray(Count - 1) As String
+    keyCollection.CopyTo(keysArray, 0)
+    Array.Sort(keysArray)
+    For Each key As String In keysArray
       Dim le As New AssessmentChartsListEntry()
-      le.Key = de
-      le.Value = CType(Item(de), AssessmentChart)
+      le.Key = key
+      le.Value = CType(Item(key), AssessmentChart)
       HashtableSerializer.Serialize(writer, le)
     Next
   End Sub

@@ -35,10 +35,10 @@ Namespace Languages
         Public Overrides Sub WriteXml(ByVal writer As XmlWriter)
             ' No sorting here, unlike AssessmentChartsDictionary, so entries come out in whatever
             ' order Keys yields.
-            For Each de As String In Keys
+            For Each key As String In Keys
                 Dim le As New LanguageListEntry()
-                le.Key = de
-                le.Value = CType(Item(de), Lang)
+                le.Key = key
+                le.Value = CType(Item(key), Lang)
                 HashtableSerializer.Serialize(writer, le)
             Next
         End Sub

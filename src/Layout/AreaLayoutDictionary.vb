@@ -46,7 +46,7 @@ Namespace Layout
         Private HashtableSerializer As XmlSerializer
 
         Public Overrides Sub WriteXml(ByVal writer As XmlWriter)
-            Dim l() As String
+            Dim keysArray() As String
 
             Dim CollectionKeys As ICollection
             'The keys for writing XML are obtained by calling Keys
@@ -54,15 +54,15 @@ Namespace Layout
 
             ' Keys are copied into a String array, so every key must be a String. With no entries
             ' the array is empty and nothing is written.
-            ReDim l(MyBase.Count - 1)
-            CollectionKeys.CopyTo(l, 0)
+            ReDim keysArray(MyBase.Count - 1)
+            CollectionKeys.CopyTo(keysArray, 0)
             ' Sorting makes the written order independent of hash order, so writing the same
             ' content twice gives the same entry order.
-            Array.Sort(l)
+            Array.Sort(keysArray)
 
             Dim key As String
             Dim ListEntry As AreaLayoutListEntry
-            For Each key In l
+            For Each key In keysArray
                 ListEntry = New AreaLayoutListEntry
                 ListEntry.Key = key
                 ListEntry.Value = CType(Me(key), AreaLayout)

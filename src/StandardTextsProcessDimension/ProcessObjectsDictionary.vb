@@ -53,13 +53,13 @@ Namespace StandardTextsProcessDimension
 			' above fail.
 			Array.Sort(KeysArray)
 
-			Dim i As ProcessObjectListEntry
+			Dim entry As ProcessObjectListEntry
 			Dim key As String
 			For Each key In KeysArray
-				i = New ProcessObjectListEntry
-				i.Key = key
-				i.Value = CType(MyBase.Item(key), ProcessObject)
-				Me.HashtableSerializer.Serialize(writer, i)
+				entry = New ProcessObjectListEntry
+				entry.Key = key
+				entry.Value = CType(MyBase.Item(key), ProcessObject)
+				Me.HashtableSerializer.Serialize(writer, entry)
 			Next key
 		End Sub
 
@@ -78,12 +78,12 @@ Namespace StandardTextsProcessDimension
 			reader.Read()
 			reader.MoveToContent()
 
-			Dim i As ProcessObjectListEntry
+			Dim entry As ProcessObjectListEntry
 			' Only elements named ProcessObjectListEntry are read. ReadEndElement then needs the
 			' parent's end tag. Entries already in the dictionary stay.
 			While reader.EOF = False AndAlso reader.Name = "ProcessObjectListEntry"
-				i = CType(Me.HashtableSerializer.Deserialize(reader), ProcessObjectListEntry)
-				Me.Add(i.Key, i.Value)
+				entry = CType(Me.HashtableSerializer.Deserialize(reader), ProcessObjectListEntry)
+				Me.Add(entry.Key, entry.Value)
 				reader.MoveToContent()
 			End While
 

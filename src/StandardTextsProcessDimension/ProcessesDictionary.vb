@@ -82,14 +82,14 @@ Namespace StandardTextsProcessDimension
 			' A key that is not a String makes the copy above fail.
 			Array.Sort(KeysArray)
 
-			Dim i As ProcessListEntry
+			Dim entry As ProcessListEntry
 			Dim key As String
 			For Each key In KeysArray
-				i = New ProcessListEntry
-				i.Key = key
+				entry = New ProcessListEntry
+				entry.Key = key
 				' A value that is not a Process makes this cast throw.
-				i.Value = CType(MyBase.Item(key), Process)
-				Me.HashtableSerializer.Serialize(writer, i)
+				entry.Value = CType(MyBase.Item(key), Process)
+				Me.HashtableSerializer.Serialize(writer, entry)
 			Next key
 		End Sub
 
@@ -112,13 +112,13 @@ Namespace StandardTextsProcessDimension
 			reader.Read()
 			reader.MoveToContent()
 
-			Dim i As ProcessListEntry
+			Dim entry As ProcessListEntry
 			' Reading stops at the first element not named ProcessListEntry, the default element
 			' name XmlSerializer gives that type. ReadEndElement then expects the closing tag.
 			' Entries already in the dictionary are kept.
 			While reader.EOF = False AndAlso reader.Name = "ProcessListEntry"
-				i = CType(Me.HashtableSerializer.Deserialize(reader), ProcessListEntry)
-                Me.Add(i.Key, i.Value)
+				entry = CType(Me.HashtableSerializer.Deserialize(reader), ProcessListEntry)
+                Me.Add(entry.Key, entry.Value)
 				reader.MoveToContent()
 			End While
 

@@ -52,14 +52,14 @@ Namespace UserFieldDefinitions
 			' Sorting makes the written order repeatable.
 			Array.Sort(KeysArray)
 
-			Dim i As UserFieldsListEntry
+			Dim entry As UserFieldsListEntry
 			Dim key As String
 			For Each key In KeysArray
-				i = New UserFieldsListEntry
-				i.Key = key
+				entry = New UserFieldsListEntry
+				entry.Key = key
 				' A value that is not a UserField makes this cast throw.
-				i.Value = CType(MyBase.Item(key), UserField)
-				Me.HashtableSerializer.Serialize(writer, i)
+				entry.Value = CType(MyBase.Item(key), UserField)
+				Me.HashtableSerializer.Serialize(writer, entry)
 			Next key
 		End Sub
 
@@ -78,12 +78,12 @@ Namespace UserFieldDefinitions
 			reader.Read()
 			reader.MoveToContent()
 
-			Dim i As UserFieldsListEntry
+			Dim entry As UserFieldsListEntry
 			' Reading ends at the first element with another name. Entries already present are
 			' kept, and a duplicate key is passed on to Add.
 			While reader.EOF = False AndAlso reader.Name = "UserFieldsListEntry"
-				i = CType(Me.HashtableSerializer.Deserialize(reader), UserFieldsListEntry)
-				Me.Add(i.Key, i.Value)
+				entry = CType(Me.HashtableSerializer.Deserialize(reader), UserFieldsListEntry)
+				Me.Add(entry.Key, entry.Value)
 				reader.MoveToContent()
 			End While
 

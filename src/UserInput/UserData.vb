@@ -501,17 +501,17 @@ Namespace UserInput
         Public Overrides Sub WriteXml(ByVal writer As System.Xml.XmlWriter)
             Dim keyCollection As ICollection = MyBase.Keys()
             ' Zero entries give a zero-length array, so an empty dictionary writes no entries.
-            Dim theList1(Me.Count - 1) As String
+            Dim keysArray(Me.Count - 1) As String
             ' Every key must be a String, or the copy throws.
-            keyCollection.CopyTo(theList1, 0)
+            keyCollection.CopyTo(keysArray, 0)
             ' Sorting makes the element order repeatable: keys "P2", "P1" are written P1 then P2.
-            Array.Sort(theList1)
+            Array.Sort(keysArray)
 
-            For Each ltItem As String In theList1
+            For Each key As String In keysArray
                 Dim pListEntry As New UserDataProcessListEntry
-                pListEntry.Key = ltItem
+                pListEntry.Key = key
                 ' Every value must be an AssessedProcessEntry, or the cast throws.
-                pListEntry.Value = CType(Me.Item(ltItem), AssessedProcessEntry)
+                pListEntry.Value = CType(Me.Item(key), AssessedProcessEntry)
                 Me.HashtableSerializer.Serialize(writer, pListEntry)
             Next
         End Sub

@@ -78,16 +78,16 @@ Namespace UserInput
         Public Overrides Sub WriteXml(ByVal writer As System.Xml.XmlWriter)
             Dim keyCollection As ICollection = MyBase.Keys()
             ' For an empty dictionary this is a zero-length array and nothing is written.
-            Dim theList1(Me.Count - 1) As String
+            Dim keysArray(Me.Count - 1) As String
             ' Every key must be a String, or copying into this array throws.
-            keyCollection.CopyTo(theList1, 0)
-            Array.Sort(theList1)
+            keyCollection.CopyTo(keysArray, 0)
+            Array.Sort(keysArray)
 
-            For Each ltItem As String In theList1
+            For Each key As String In keysArray
                 Dim pListEntry As New UserValueListEntry
-                pListEntry.Key = ltItem
+                pListEntry.Key = key
                 ' Every value must be a UserValue, or the cast throws.
-                pListEntry.Value = CType(Me.Item(ltItem), UserValue)
+                pListEntry.Value = CType(Me.Item(key), UserValue)
                 Me.HashtableSerializer.Serialize(writer, pListEntry)
             Next
         End Sub
